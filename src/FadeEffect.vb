@@ -18,11 +18,11 @@ Friend NotInheritable Class FadeEffect
 
     Friend Sub New(ByVal obj As Object)
         Target = obj
-        OriginalSize.Width = CInt(CallByName(obj, "", CallType.Get))
-        OriginalSize.Height = CInt(CallByName(obj, "", CallType.Get))
-        Center.X = CInt(CallByName(obj, "", CallType.Get) + CallByName(obj, "", CallType.Get) \ 2)
-        Center.Y = CInt(CallByName(obj, "", CallType.Get) + CallByName(obj, "", CallType.Get) \ 2)
-        Me.OriginalColor = CType(CallByName(obj, "", CallType.Get), Color)
+        OriginalSize.Width = CInt(CallByName(obj, "Width", CallType.Get))
+        OriginalSize.Height = CInt(CallByName(obj, "Height", CallType.Get))
+        Center.X = CInt(CallByName(obj, "Left", CallType.Get) + CallByName(obj, "Width", CallType.Get) \ 2)
+        Center.Y = CInt(CallByName(obj, "Top", CallType.Get) + CallByName(obj, "Height", CallType.Get) \ 2)
+        Me.OriginalColor = CType(CallByName(obj, "BackColor", CallType.Get), Color)
     End Sub
 
     ''' <summary>
@@ -44,30 +44,30 @@ Friend NotInheritable Class FadeEffect
                 ' targets never grow, and large ones end near 1.22 times their size.
                 CurrentSize.Width = CInt(CurrentSize.Width * 1.01)
                 CurrentSize.Height = CInt(CurrentSize.Height * 1.01)
-                CallByName(Target, "", CallType.Let, Center.X - CurrentSize.Width \ 2)
-                CallByName(Target, "", CallType.Let, Center.Y - CurrentSize.Height \ 2)
-                CallByName(Target, "", CallType.Let, CurrentSize)
+                CallByName(Target, "Left", CallType.Let, Center.X - CurrentSize.Width \ 2)
+                CallByName(Target, "Top", CallType.Let, Center.Y - CurrentSize.Height \ 2)
+                CallByName(Target, "Size", CallType.Let, CurrentSize)
                 CurrentColor = Color.FromArgb(CurrentColor.A, CurrentColor.R, CInt(CurrentColor.G / 1.01), CInt(CurrentColor.B / 1.01))
-                CallByName(Target, "", CallType.Let, CurrentColor)
-                CallByName(Target, "", CallType.Method)
+                CallByName(Target, "BackColor", CallType.Let, CurrentColor)
+                CallByName(Target, "Refresh", CallType.Method)
             Case Is < 40
                 CurrentSize.Width = CInt(CurrentSize.Width / 1.01)
                 CurrentSize.Height = CInt(CurrentSize.Height / 1.01)
-                CallByName(Target, "", CallType.Let, Center.X - CurrentSize.Width \ 2)
-                CallByName(Target, "", CallType.Let, Center.Y - CurrentSize.Height \ 2)
-                CallByName(Target, "", CallType.Let, CurrentSize)
+                CallByName(Target, "Left", CallType.Let, Center.X - CurrentSize.Width \ 2)
+                CallByName(Target, "Top", CallType.Let, Center.Y - CurrentSize.Height \ 2)
+                CallByName(Target, "Size", CallType.Let, CurrentSize)
                 ' The clamp keeps each channel at or below 255, which Color.FromArgb requires.
                 CurrentColor = Color.FromArgb(CurrentColor.A, CurrentColor.R, CInt(Math.Min(CurrentColor.G * 1.01, 255)), CInt(Math.Min(CurrentColor.B * 1.01, 255)))
-                CallByName(Target, "", CallType.Let, CurrentColor)
-                CallByName(Target, "", CallType.Method)
+                CallByName(Target, "BackColor", CallType.Let, CurrentColor)
+                CallByName(Target, "Refresh", CallType.Method)
             ' Restores the stored originals because per-step rounding means the shrink phase need
             ' not land back on the starting size or colour.
             Case Else
-                CallByName(Target, "", CallType.Let, OriginalSize)
-                CallByName(Target, "", CallType.Let, Center.X - OriginalSize.Width \ 2)
-                CallByName(Target, "", CallType.Let, Center.Y - OriginalSize.Height \ 2)
-                CallByName(Target, "", CallType.Let, OriginalColor)
-                CallByName(Target, "", CallType.Method)
+                CallByName(Target, "Size", CallType.Let, OriginalSize)
+                CallByName(Target, "Left", CallType.Let, Center.X - OriginalSize.Width \ 2)
+                CallByName(Target, "Top", CallType.Let, Center.Y - OriginalSize.Height \ 2)
+                CallByName(Target, "BackColor", CallType.Let, OriginalColor)
+                CallByName(Target, "Refresh", CallType.Method)
                 Tim.Enabled = False
         End Select
         StepCount += 1

@@ -119,6 +119,7 @@ Partial Class frmHelp
         Me.cmdOK.Name = "cmdOK"
         Me.cmdOK.Size = New System.Drawing.Size(110, 24)
         Me.cmdOK.TabIndex = 0
+        Me.cmdOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.cmdOK.Text = "OK"
         '
         'frmHelp

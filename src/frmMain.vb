@@ -18,8 +18,8 @@ Public Class frmMain
             Else
                 ' Only the source choice updates InitDir, so the destination dialog opens in the
                 ' source folder.
-                InitDir = OpenFileDialog1.FileName.Substring(0, OpenFileDialog1.FileName.LastIndexOf("\"))
-                lblSrc.Text = OpenFileDialog1.FileName.Substring(OpenFileDialog1.FileName.LastIndexOf("\") + 1)
+                InitDir = OpenFileDialog1.FileName.Substring(0, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
+                lblSrc.Text = OpenFileDialog1.FileName.Substring(OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 srcFilename = OpenFileDialog1.FileName
                 srcSelected = True
                 ' Convert is enabled only once both files are chosen and is never disabled again.
@@ -36,7 +36,7 @@ Public Class frmMain
             If SaveFileDialog1.FileName = srcFilename Then
                 MessageBox.Show("Same File - No Need for Conversion...", "System Message", MessageBoxButtons.OK)
             Else
-                lblDest.Text = SaveFileDialog1.FileName.Substring(SaveFileDialog1.FileName.LastIndexOf("\") + 1)
+                lblDest.Text = SaveFileDialog1.FileName.Substring(SaveFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 destFilename = SaveFileDialog1.FileName
                 destSelected = True
                 If srcSelected Then
@@ -70,10 +70,12 @@ Public Class frmMain
         Dim dummy As frmAnalyse = Nothing
         Dim gp As New frmAnalyse(dummy)
         If analyseFile(srcFilename, gp) Then
-            fixRecords(gp)
+            fixRecords(New With {.Items = {gp}})
             'fixRecords is called to adjust the GPS timestamps in the binary records in case this is a GPS with a rollover date problem.
             saveFile(destFilename, gp, True)
             lblDone.Visible = True
+            Dim fade As New FadeEffect(lblDone)
+            fade.StartAnimation()
             Me.Cursor = Cursors.WaitCursor
             ' 51 passes of 20 ms keep "Completed" visible for about one second. DoEvents lets the
             ' label repaint while the UI thread waits.

@@ -20,6 +20,104 @@ Module BinaryRecords
     Friend Version As Short = 50
 
     ''' <summary>
+    ''' Loads the records of a .GPS file into info; a file that isn't one, or can't be read, is logged
+    ''' and shown to the user, and gives False.
+    ''' </summary>
+    Friend Function analyseFile(ByVal fileName As String, ByVal info As frmAnalyse) As Boolean
+        info.initialiseForNewData()
+        Try
+            Using reader As New IO.BinaryReader(IO.File.OpenRead(fileName))
+                If Not reader.ReadBytes(AppState.Signature.Length).SequenceEqual(AppState.Signature) Then
+                    Throw New SimpleAppException(fileName & " is not a GPS file")
+                End If
+                reader.ReadInt16()
+                Dim count As Integer = reader.ReadInt32()
+                ReDim info.binData(count)
+                For index As Integer = 0 To count - 1
+                    With info.binData(index)
+                        .CreatedAt = New Date(reader.ReadInt64())
+                        .Weight = reader.ReadDouble()
+                        .Height = reader.ReadDouble()
+                        .Rank = reader.ReadInt16()
+                        .Level = reader.ReadInt16()
+                        .Grade = reader.ReadInt16()
+                        .Ratio = reader.ReadSingle()
+                        .Scale = reader.ReadSingle()
+                        .Count = reader.ReadInt32()
+                        .Index = reader.ReadInt16()
+                        .Label = reader.ReadString()
+                        .Caption = reader.ReadString()
+                        .Priority = reader.ReadInt16()
+                        .Tint = Color.FromArgb(reader.ReadInt32())
+                        .Slot = reader.ReadInt16()
+                        .Total = reader.ReadInt32()
+                        .Mean = reader.ReadDouble()
+                        .Minimum = reader.ReadDouble()
+                        .Maximum = reader.ReadDouble()
+                        .Offset = reader.ReadSingle()
+                        .Factor = reader.ReadSingle()
+                        .Threshold = reader.ReadSingle()
+                        .Ticks = reader.ReadInt64()
+                        .Kind = CType(reader.ReadInt32(), RecordKind)
+                    End With
+                Next
+                info.records = count
+            End Using
+            Return True
+        Catch ex As Exception
+            WriteErrorToLog(info.Name, ex)
+            MessageBox.Show("The source file could not be read: " & ex.Message, "ERROR!", MessageBoxButtons.OK)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Writes info's records to fileName in the layout that analyseFile reads.
+    ''' </summary>
+    Friend Sub saveFile(ByVal fileName As String, ByVal info As frmAnalyse, ByVal closeFile As Boolean)
+        OutputStream = New IO.FileStream(fileName, IO.FileMode.Create)
+        OutputWriter = New IO.BinaryWriter(OutputStream)
+        CurrentFileName = fileName
+        IsOpen = True
+        RecordCount = info.records
+        OutputWriter.Write(AppState.Signature)
+        OutputWriter.Write(Version)
+        OutputWriter.Write(RecordCount)
+        For index As Integer = 0 To RecordCount - 1
+            With info.binData(index)
+                OutputWriter.Write(.CreatedAt.Ticks)
+                OutputWriter.Write(.Weight)
+                OutputWriter.Write(.Height)
+                OutputWriter.Write(.Rank)
+                OutputWriter.Write(.Level)
+                OutputWriter.Write(.Grade)
+                OutputWriter.Write(.Ratio)
+                OutputWriter.Write(.Scale)
+                OutputWriter.Write(.Count)
+                OutputWriter.Write(.Index)
+                OutputWriter.Write(If(.Label, ""))
+                OutputWriter.Write(If(.Caption, ""))
+                OutputWriter.Write(.Priority)
+                OutputWriter.Write(.Tint.ToArgb())
+                OutputWriter.Write(.Slot)
+                OutputWriter.Write(.Total)
+                OutputWriter.Write(.Mean)
+                OutputWriter.Write(.Minimum)
+                OutputWriter.Write(.Maximum)
+                OutputWriter.Write(.Offset)
+                OutputWriter.Write(.Factor)
+                OutputWriter.Write(.Threshold)
+                OutputWriter.Write(.Ticks)
+                OutputWriter.Write(CInt(.Kind))
+            End With
+        Next
+        If closeFile Then
+            OutputWriter.Close()
+            IsOpen = False
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Zero is the default value of an enum field, so a new TimingRecord carries None in Kind until
     ''' it is set.
     ''' </summary>
@@ -189,6 +287,17 @@ End Module
 
 Module DocumentPaths
     Private BasePath As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & ""
+
+    ''' <summary>
+    ''' Appends a dated line with the form's name and the exception's message to the log in BasePath.
+    ''' </summary>
+    Friend Sub devTrace(ByVal formName As String, ByVal ex As Exception)
+        IO.File.AppendAllText(IO.Path.Combine(BasePath, "GPSrollBackFix.log"), Now & " " & formName & ": " & ex.Message & Environment.NewLine)
+    End Sub
+
+    Friend Sub WriteErrorToLog(ByVal formName As String, ByVal ex As Exception)
+        devTrace(formName, ex)
+    End Sub
 
     Friend Enum StatusCode
         None = 0
