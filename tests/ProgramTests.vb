@@ -62,6 +62,21 @@ Public Class ProgramTests
     End Sub
 
     ''' <summary>
+    ''' Chooses both files with the Browse buttons and presses Convert; gives back the text of the
+    ''' message box that Convert showed, Nothing where it showed none.
+    ''' </summary>
+    Private Shared Function ConvertOnTheForm(ByVal source As String, ByVal destination As String) As String
+        Using main As New frmMain
+            main.Show()
+            Browse(Find(Of Button)(main, "cmdSrc"), source)
+            Browse(Find(Of Button)(main, "cmdDest"), destination)
+            Dim message As Func(Of String) = AnswerMessageBox()
+            Find(Of Button)(main, "cmdConvert").PerformClick()
+            Return message()
+        End Using
+    End Function
+
+    ''' <summary>
     ''' A .GPS file in the layout of the README: each record's date, then its other fields as distinct
     ''' bytes around its two strings.
     ''' </summary>
@@ -162,14 +177,7 @@ Public Class ProgramTests
         Dim recent As New Date(Now.Year - 15, 1, 1, 0, 0, 1)
         Dim source As String = WriteGps(rolledBack, recent)
         Dim destination As String = Path.Combine(folder, "fixed.gps")
-        Using main As New frmMain
-            main.Show()
-            Browse(Find(Of Button)(main, "cmdSrc"), source)
-            Browse(Find(Of Button)(main, "cmdDest"), destination)
-            Dim message As Func(Of String) = AnswerMessageBox()
-            Find(Of Button)(main, "cmdConvert").PerformClick()
-            Assert.Null(message())
-        End Using
+        Assert.Null(ConvertOnTheForm(source, destination))
 
         Dim expected() As Byte = File.ReadAllBytes(source)
         BitConverter.GetBytes(rolledBack.AddDays(7168).Ticks).CopyTo(expected, 20)
@@ -181,16 +189,8 @@ Public Class ProgramTests
         Dim source As String = Path.Combine(folder, "notes.gps")
         File.WriteAllText(source, "not a GPS file")
         Dim destination As String = Path.Combine(folder, "fixed.gps")
-        Dim message As Func(Of String)
-        Using main As New frmMain
-            main.Show()
-            Browse(Find(Of Button)(main, "cmdSrc"), source)
-            Browse(Find(Of Button)(main, "cmdDest"), destination)
-            message = AnswerMessageBox()
-            Find(Of Button)(main, "cmdConvert").PerformClick()
-        End Using
 
-        Assert.Contains(source, message())
+        Assert.Contains(source, ConvertOnTheForm(source, destination))
         Assert.False(File.Exists(destination))
         Dim log As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "GPSrollBackFix.log")
         Assert.Contains(source, File.ReadAllText(log))
