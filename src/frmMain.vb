@@ -45,7 +45,7 @@ Public Class frmMain
             End If
         End If
     End Sub
-    Private Sub fixRecords(ByVal listOfRecords As Object)
+    Private Function fixRecords(ByVal listOfRecords As Object) As Boolean
         Try
             ' Late-bound, so the argument must expose Items whose elements are frmAnalyse.
             For Each record As frmAnalyse In listOfRecords.Items
@@ -60,17 +60,19 @@ Public Class frmMain
                     End If
                 Next
             Next
+            Return True
         Catch err As Exception
             WriteErrorToLog(Me.Name, err)
             MessageBox.Show("An error occured during fixing date/time of records", "ERROR!", MessageBoxButtons.OK)
+            Return False
         End Try
 
-    End Sub
+    End Function
     Private Sub cmdConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConvert.Click
         Dim dummy As frmAnalyse = Nothing
         Dim gp As New frmAnalyse(dummy)
         If analyseFile(srcFilename, gp) Then
-            fixRecords(New With {.Items = {gp}})
+            If Not fixRecords(New With {.Items = {gp}}) Then Exit Sub
             'fixRecords is called to adjust the GPS timestamps in the binary records in case this is a GPS with a rollover date problem.
             saveFile(destFilename, gp, True)
             lblDone.Visible = True
