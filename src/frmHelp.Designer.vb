@@ -36,7 +36,7 @@ Partial Class frmHelp
         '
         'pbLogo
         '
-        Me.pbLogo.Image = Global.GPSrollBackFix.Resources.GetLogoImage()
+        Me.pbLogo.Image = Global.GPSrollBackFix.My.Resources.Resources.GetLogoImage()
         Me.pbLogo.InitialImage = Nothing
         Me.pbLogo.Location = New System.Drawing.Point(15, 12)
         Me.pbLogo.Name = "pbLogo"

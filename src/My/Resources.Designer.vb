@@ -3,61 +3,64 @@ Option Explicit On
 
 Imports System
 
-'''<summary>
-'''  A strongly-typed resource class, for looking up localized strings, etc.
-'''</summary>
-<Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"),  _
- Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
- Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
-Friend Module Resources
-
-    Private resourceMan As Global.System.Resources.ResourceManager
-
-    Private resourceCulture As Global.System.Globalization.CultureInfo
+Namespace My.Resources
 
     '''<summary>
-    '''  Returns the cached ResourceManager instance used by this class.
+    '''  A strongly-typed resource class, for looking up localized strings, etc.
     '''</summary>
-    Friend Function GetResourceManager() As Global.System.Resources.ResourceManager
-        If Object.ReferenceEquals(resourceMan, Nothing) Then
-            Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("My.Resources.Resources", GetType(Resources).Assembly)
-            resourceMan = temp
-        End If
-        Return resourceMan
-    End Function
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
+    Friend Module Resources
 
-    Friend Function GetResourceCulture() As Global.System.Globalization.CultureInfo
-        Return resourceCulture
-    End Function
+        Private resourceMan As Global.System.Resources.ResourceManager
 
-    '''<summary>
-    '''  Overrides the current thread's CurrentUICulture property for all
-    '''  resource lookups using this strongly typed resource class.
-    '''</summary>
-    Friend Sub SetResourceCulture(ByVal value As Global.System.Globalization.CultureInfo)
-        resourceCulture = value
-    End Sub
+        Private resourceCulture As Global.System.Globalization.CultureInfo
 
-    '''<summary>
-    '''  Looks up a localized string similar to Default Style.
-    '''</summary>
-    Friend Function GetDefaultText() As String
-        Return GetResourceManager().GetString("Default_Style", resourceCulture)
-    End Function
+        '''<summary>
+        '''  Returns the cached ResourceManager instance used by this class.
+        '''</summary>
+        Friend Function GetResourceManager() As Global.System.Resources.ResourceManager
+            If Object.ReferenceEquals(resourceMan, Nothing) Then
+                Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("My.Resources.Resources", GetType(Resources).Assembly)
+                resourceMan = temp
+            End If
+            Return resourceMan
+        End Function
 
-    '''<summary>
-    '''  Looks up a localized resource of type System.Drawing.Bitmap.
-    '''</summary>
-    Friend Function GetIconImage() As System.Drawing.Bitmap
-        Dim obj As Object = GetResourceManager().GetObject("DLLs", resourceCulture)
-        Return CType(obj, System.Drawing.Bitmap)
-    End Function
+        Friend Function GetResourceCulture() As Global.System.Globalization.CultureInfo
+            Return resourceCulture
+        End Function
 
-    '''<summary>
-    '''  Looks up a localized resource of type System.Drawing.Bitmap.
-    '''</summary>
-    Friend Function GetLogoImage() As System.Drawing.Bitmap
-        Dim obj As Object = GetResourceManager().GetObject("Framework_Art", resourceCulture)
-        Return CType(obj, System.Drawing.Bitmap)
-    End Function
-End Module
+        '''<summary>
+        '''  Overrides the current thread's CurrentUICulture property for all
+        '''  resource lookups using this strongly typed resource class.
+        '''</summary>
+        Friend Sub SetResourceCulture(ByVal value As Global.System.Globalization.CultureInfo)
+            resourceCulture = value
+        End Sub
+
+        '''<summary>
+        '''  Looks up a localized string similar to Default Style.
+        '''</summary>
+        Friend Function GetDefaultText() As String
+            Return GetResourceManager().GetString("Default_Style", resourceCulture)
+        End Function
+
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Friend Function GetIconImage() As System.Drawing.Bitmap
+            Dim obj As Object = GetResourceManager().GetObject("DLLs", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Function
+
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Friend Function GetLogoImage() As System.Drawing.Bitmap
+            Dim obj As Object = GetResourceManager().GetObject("Framework_Art", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Function
+    End Module
+End Namespace
