@@ -21,7 +21,7 @@ Namespace My
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
     Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
         If My.Application.SaveMySettingsOnExit Then
-            Global.GPSrollBackFix.SettingsAccessor.GetSettings().Save()
+            My.Settings.Save()
         End If
     End Sub
 #End If
@@ -44,13 +44,15 @@ Namespace My
             End Get
         End Property
     End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.GPSrollBackFix.My.MySettings
+            Get
+                Return Global.GPSrollBackFix.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
-
-<Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
- Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
-Friend Module SettingsAccessor
-
-    Friend Function GetSettings() As Global.GPSrollBackFix.My.MySettings
-        Return Global.GPSrollBackFix.My.MySettings.Default
-    End Function
-End Module
