@@ -69,8 +69,7 @@ Public Class frmMain
 
     End Function
     Private Sub cmdConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConvert.Click
-        Dim dummy As frmAnalyse = Nothing
-        Dim gp As New frmAnalyse(dummy)
+        Dim gp As New frmAnalyse(Nothing)
         If analyseFile(srcFilename, gp) Then
             If Not fixRecords(New With {.Items = {gp}}) Then Exit Sub
             'fixRecords is called to adjust the GPS timestamps in the binary records in case this is a GPS with a rollover date problem.
