@@ -286,7 +286,7 @@ Module AppState
 End Module
 
 Module DocumentPaths
-    Private BasePath As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & ""
+    Private BasePath As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments
 
     ''' <summary>
     ''' Appends a dated line with the form's name and the exception's message to the log in BasePath.
